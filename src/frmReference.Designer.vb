@@ -36,6 +36,7 @@ Partial Class frmReference
         '
         'DataGridView
         '
+        Me.DataGridView.AllowUserToAddRows = False
         Me.DataGridView.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DataGridView.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Column4, Me.Column1, Me.Column2, Me.Column3})
         Me.DataGridView.Location = New System.Drawing.Point(0, 0)

@@ -3,13 +3,41 @@
 ''' </summary>
 Public Class frmMainTest
 
+    Private ReadOnly ini As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SSHC4BSample_Setting.ini")
+
+    ''' <summary>
+    ''' frmMain started with auto-connect on, on the line to a fresh controller stand-in.
+    ''' </summary>
+    Private Function StartConnected(ByVal line As StandInLine) As frmMain
+        IO.File.WriteAllLines(ini, New String() {"[Shutter]", "AutoConnectFlag=True", "COMPortName=" & line.Link})
+        Dim form As New frmMain
+        form.Show()
+        Assert.True(form.ShutterControlClass.IsOpen)
+        Return form
+    End Function
+
+    ''' <summary>
+    ''' Lets the status monitor's updates run until the condition holds.
+    ''' </summary>
+    Private Sub WaitFor(ByVal condition As Func(Of Boolean))
+        Dim limit As Date = Date.Now.AddSeconds(5)
+        While Not condition() AndAlso Date.Now < limit
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Assert.True(condition())
+    End Sub
+
+    Private Sub Click(ByVal form As Form, ByVal name As String)
+        CType(form.Controls(name), Button).PerformClick()
+    End Sub
+
     Private Function MenuItem(ByVal form As Form, ByVal menu As String, ByVal item As String) As ToolStripMenuItem
         Return CType(CType(form.MainMenuStrip.Items(menu), ToolStripMenuItem).DropDownItems(item), ToolStripMenuItem)
     End Function
 
     <Fact>
     Public Sub StartsDisconnectedAndKeepsTheSettingsAcrossAnExit()
-        Dim ini As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SSHC4BSample_Setting.ini")
         IO.File.WriteAllLines(ini, New String() {"[Shutter]", "AutoConnectFlag=False", "COMPortName=COM12"})
 
         Using form As New frmMain
@@ -30,6 +58,7 @@ Public Class frmMainTest
 
     <Fact>
     Public Sub VersionInformationShowsTheNameAndVersion()
+        IO.File.Delete(ini)
         Using form As New frmMain
             form.Show()
             MenuItem(form, "MenuStrip_Help", "Help_About").PerformClick()
@@ -37,6 +66,73 @@ Public Class frmMainTest
             Assert.Equal("SSHC4BSample v1.0.0", about.Controls("Label_Version").Text)
             CType(about.Controls("Button_OK"), Button).PerformClick()
             Assert.True(about.IsDisposed)
+            form.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AutoConnectThenOpenAndCloseAreShownByTheMonitor()
+        Using line As New StandInLine, form As frmMain = StartConnected(line)
+            Assert.True(form.Controls("Button_OperateCH1").Enabled)
+            Click(form, "Button_OperateCH1")
+            WaitFor(Function() form.Controls("Button_OperateCH1").Text = "CLOSE")
+            Assert.Equal(Color.DeepSkyBlue, form.Controls("Label_StateCH1").BackColor)
+            Assert.Equal(Color.Black, form.Controls("Label_Ilock").BackColor)
+            Click(form, "Button_OperateCH1")
+            WaitFor(Function() form.Controls("Button_OperateCH1").Text = "OPEN")
+            Assert.Equal(Color.Black, form.Controls("Label_StateCH1").BackColor)
+            form.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub InterlockInputTurnsTheIndicatorRed()
+        Using line As New StandInLine(interlock:=True), form As frmMain = StartConnected(line)
+            WaitFor(Function() form.Controls("Label_Ilock").BackColor = Color.OrangeRed)
+            form.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ModelDriveModeAndTimerReachTheController()
+        Using line As New StandInLine, form As frmMain = StartConnected(line)
+            CType(form.Controls("ComboBox_ModelCH3"), ComboBox).SelectedIndex = 1
+            Assert.Equal(clsShutterChannel.ShutterModelKind.Model_Solenoid, form.ShutterControlClass.ShutterModel(3))
+
+            Assert.False(form.Controls("Button_SetTimerCH2").Enabled)
+            CType(form.Controls("ComboBox_DriveModeCH2"), ComboBox).SelectedIndex = 1
+            Assert.Equal(clsShutterChannel.DriveModeKind.Mode_Timer, form.ShutterControlClass.DriveMode(2))
+            Assert.True(form.Controls("NTextBox_TimerValueCH2").Enabled)
+            Assert.True(form.Controls("Button_SetTimerCH2").Enabled)
+            Assert.False(form.Controls("CheckBox_IsOperateCH2").Enabled)
+
+            form.Controls("NTextBox_TimerValueCH2").Text = "2.5"
+            Click(form, "Button_SetTimerCH2")
+            Assert.True(form.ShutterControlClass.GetTimerValue(2))
+            Assert.Equal(25, form.ShutterControlClass.TimerValue(2))
+            Assert.Equal(Color.LightSteelBlue, form.Controls("NTextBox_TimerValueCH2").BackColor)
+            form.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AllAxesControlTogglesTheTickedBulkChannels()
+        Using line As New StandInLine, form As frmMain = StartConnected(line)
+            CType(form.Controls("ComboBox_DriveModeCH2"), ComboBox).SelectedIndex = 1
+            Click(form, "Button_AllCheckAndRelease")
+            Assert.Equal("R", form.Controls("Button_AllCheckAndRelease").Text)
+            Click(form, "Button_OperateAllChannel")
+            Dim shutter As clsShutterController = form.ShutterControlClass
+            For ch As Integer = 1 To 4
+                Assert.True(CType(form.Controls("CheckBox_IsOperateCH" & ch), CheckBox).Checked)
+                Assert.True(shutter.GetOpenState(ch))
+                Assert.Equal(ch <> 2, shutter(ch))
+            Next
+
+            Click(form, "Button_AllCheckAndRelease")
+            Assert.Equal("C", form.Controls("Button_AllCheckAndRelease").Text)
+            Assert.False(CType(form.Controls("CheckBox_IsOperateCH1"), CheckBox).Checked)
+            Assert.False(form.Controls("Button_OperateAllChannel").Enabled)
             form.Close()
         End Using
     End Sub

@@ -1,0 +1,33 @@
+Imports System.IO.Ports
+
+''' <summary>
+''' A serial line to a fresh controller stand-in (stubs/serialline), and clsShutterController on a
+''' SerialPort joined to it the way frmMain joins them. Needs stubs/ptyserial.so in LD_PRELOAD.
+''' </summary>
+Public Class StandInLine
+    Implements IDisposable
+
+    Private Shared ReadOnly script As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/serialline"))
+    Public ReadOnly Link As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "COM" & Guid.NewGuid().ToString("N"))
+    Public ReadOnly Port As New SerialPort
+    Public ReadOnly Shutter As clsShutterController
+
+    Public Sub New(Optional ByVal interlock As Boolean = False)
+        Call Run("start " & Link & If(interlock, " --interlock", ""))
+        Shutter = New clsShutterController(Port)
+        Shutter.PortName = Link
+    End Sub
+
+    Private Sub Run(ByVal arguments As String)
+        Using p As Process = Process.Start(New ProcessStartInfo("bash", script & " " & arguments) With {.UseShellExecute = False})
+            p.WaitForExit()
+            Assert.Equal(0, p.ExitCode)
+        End Using
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Port.Close()
+        Call Run("stop " & Link)
+    End Sub
+
+End Class
