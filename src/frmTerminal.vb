@@ -46,6 +46,8 @@ Public Class frmTerminal
             End If
         End If
 
+        ' A typed command may have changed a setting, so the controller class reads them back.
+        Call CheckSettingStatus()
     End Sub
 
     Private Sub Fm_Terminal_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -62,7 +64,7 @@ Public Class frmTerminal
         result_command = shutter.SendCommand(TextBox_Commands.Text)
         ' On failure nothing is logged, so the log only ever holds commands that were accepted.
         If result_command = False Then
-            Call CreateErrorMessage(command_errormessage)
+            Call CreateErrorMessage(shutter.LastErrorMessage)
             Return
         End If
 

@@ -71,6 +71,12 @@ Public Class frmMainTest
     End Sub
 
     <Fact>
+    Public Sub UserManualShipsBesideTheProgram()
+        Dim pdf As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SSHC4BSample User's Manual_E.pdf")
+        Assert.StartsWith("%PDF", IO.File.ReadAllText(pdf))
+    End Sub
+
+    <Fact>
     Public Sub AutoConnectThenOpenAndCloseAreShownByTheMonitor()
         Using line As New StandInLine, form As frmMain = StartConnected(line)
             Assert.True(form.Controls("Button_OperateCH1").Enabled)
