@@ -566,6 +566,7 @@ Public Class frmMain
         ' thread.
         If status_error_flag = TRUE Then
             Call CreateErrorMessage(shutter.LastErrorMessage)
+            status_error_flag = STATUSERROR_FLAG_DEFAULT                        ' the next connection is monitored again
         End If
     End Sub
 #End Region
