@@ -71,6 +71,34 @@ Public Class frmMainTest
     End Sub
 
     <Fact>
+    Public Sub DeviceSettingShowsTheSettingsAndFixedKeepsTheAutoConnectBox()
+        IO.File.WriteAllLines(ini, New String() {"[Shutter]", "AutoConnectFlag=False", "COMPortName=COM12"})
+        Using form As New frmMain, answer As New Timer
+            form.Show()
+            Dim shownPort As String = Nothing
+            Dim shownState As String = Nothing
+            ' The dialog is modal: its controls are worked from a timer inside its message loop.
+            AddHandler answer.Tick, Sub()
+                                        Dim dialog As Form = Application.OpenForms("frmDeviceConfig")
+                                        If dialog Is Nothing Then Return
+                                        answer.Stop()
+                                        shownPort = dialog.Controls.Find("CComboBox_ComPort", True)(0).Text
+                                        shownState = dialog.Controls.Find("Label_IsOpen", True)(0).Text
+                                        CType(dialog.Controls("CheckBox_AutoConnect"), CheckBox).Checked = True
+                                        CType(dialog.Controls("Button_Fixed"), Button).PerformClick()
+                                    End Sub
+            answer.Interval = 50
+            answer.Start()
+            MenuItem(form, "MenuStrip_Tool", "Config_Device").PerformClick()
+            Assert.Equal("COM12", shownPort)
+            Assert.Equal("disconnect", shownState)
+            Assert.True(form.ShutterParameters.auto_connect_flag)
+            Assert.Equal("COM12", form.ShutterParameters.com_port_name)
+            form.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub UserManualShipsBesideTheProgram()
         Dim pdf As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SSHC4BSample User's Manual_E.pdf")
         Assert.StartsWith("%PDF", IO.File.ReadAllText(pdf))
