@@ -355,12 +355,17 @@ Public Class clsShutterController
 
                 If connect_condition = ConnectConditionKind.interrupt_use Then
                     'interrupt = yes
+                    ' The second line is awaited for the read timeout; without it the call fails
+                    ' the way a missing reply does.
+                    Dim wait_limit As Date = Date.Now.AddMilliseconds(comports.ReadTimeout)
                     While comports.BytesToRead >= 0
                         If comports.BytesToRead > 0 Then
                             recieve_command_second = comports.ReadLine()
                             If Command() = "debug" Then
                             End If
                             Exit While
+                        ElseIf Date.Now > wait_limit Then
+                            Throw New TimeoutException()
                         End If
                     End While
                     ' The cached open state changes here only when interrupts are in use;
@@ -826,12 +831,15 @@ Public Class clsShutterController
                 If connect_condition = ConnectConditionKind.interrupt_use Then
                     If Mid(sendcom, 1, 2) = "SH" Then   '開閉コマンド 
                         'interrupt = yes
+                        Dim wait_limit As Date = Date.Now.AddMilliseconds(comports.ReadTimeout)
                         While comports.BytesToRead >= 0
                             If comports.BytesToRead > 0 Then
                                 recieve_command_second = comports.ReadLine()
                                 If Command() = "debug" Then
                                 End If
                                 Exit While
+                            ElseIf Date.Now > wait_limit Then
+                                Throw New TimeoutException()
                             End If
                         End While
                     End If

@@ -77,6 +77,19 @@ Public Class clsShutterControllerTest
     End Sub
 
     <Fact>
+    Public Sub ShFailsWhenTheSecondLineNeverComes()
+        Assert.True(shutter.ConnectDevice())
+        ' The class expects interrupts while the controller has them off: no second line comes.
+        shutter.ConnectCondition = clsShutterController.ConnectConditionKind.interrupt_use
+        For Each send As Func(Of Boolean) In New Func(Of Boolean)() {Function() shutter.OpenShutter(1, True), Function() shutter.SendCommand("SH 1,0")}
+            Dim sent As Threading.Tasks.Task(Of Boolean) = Threading.Tasks.Task.Run(send)
+            Assert.True(sent.Wait(5000))
+            Assert.False(sent.Result)
+            Assert.Equal(noError & "The operation has timed out.", shutter.LastErrorMessage)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub RawSpCommandRefreshesTheConnectCondition()
         Assert.True(shutter.ConnectDevice())
         Assert.True(shutter.SendCommand("SP 1"))
