@@ -244,6 +244,8 @@ Public Class frmMain
             End If
         Catch outEx As Exception
             Call CreateErrorMessage(outEx.Message)
+        Finally
+            p.Dispose()
         End Try
     End Sub
     ''' <summary>
@@ -980,8 +982,8 @@ Public Class frmMain
     ''' </summary>
     ''' <remarks></remarks>
     Private Sub SetEnabled()
-        ' Every per-channel control follows the connection state; timer inputs then follow each
-        ' channel's drive mode.
+        ' Every per-channel control follows the connection state; while connected, timer inputs
+        ' then follow each channel's drive mode.
         If shutter.IsOpen Then
             Me.Button_AllCheckAndRelease.Enabled = True                             '全チェック解除ボタン有効
             Dim Ch As Integer
@@ -1005,7 +1007,8 @@ Public Class frmMain
                 Me.SingleChannelOperateButtonList(Ch).Enabled = FALSE               '単一チャンネル操作ボタン無効
                 Me.ModelComboBoxList(Ch).Enabled = FALSE                            '選択リストボックス無効
                 Me.DriveModeComboBoxList(Ch).Enabled = FALSE                        '選択リストボックス無効
-                Call SetEnabledforTimerModeParameter(Ch)                            'リストボックスはすべて無効なので全チャンネルのタイマー設定項目は無効
+                Me.TimerValueTextBoxList(Ch).Enabled = FALSE                        'リストボックスはすべて無効なので全チャンネルのタイマー設定項目は無効
+                Me.TimerValueSetButtonList(Ch).Enabled = FALSE
             Next
         End If
     End Sub
