@@ -8,14 +8,16 @@ Public Class StandInLine
     Implements IDisposable
 
     Private Shared ReadOnly script As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/serialline"))
-    Public ReadOnly Link As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "COM" & Guid.NewGuid().ToString("N"))
+    Public ReadOnly Link As String
     Public ReadOnly Port As New SerialPort
     Public ReadOnly Shutter As clsShutterController
 
-    Public Sub New(Optional ByVal interlock As Boolean = False)
-        Call Run("start " & Link & If(interlock, " --interlock", ""))
+    ''' <param name="link">Where the line is linked; by default a fresh name beside the tests.</param>
+    Public Sub New(Optional ByVal interlock As Boolean = False, Optional ByVal link As String = Nothing)
+        Me.Link = If(link, IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "COM" & Guid.NewGuid().ToString("N")))
+        Call Run("start " & Me.Link & If(interlock, " --interlock", ""))
         Shutter = New clsShutterController(Port)
-        Shutter.PortName = Link
+        Shutter.PortName = Me.Link
     End Sub
 
     Private Sub Run(ByVal arguments As String)

@@ -120,6 +120,46 @@ Public Class frmMainTest
     End Sub
 
     <Fact>
+    Public Sub AfterAFailedPollAReconnectIsMonitoredAgain()
+        Using first As New StandInLine, second As New StandInLine(link:=IO.Path.Combine(Environment.CurrentDirectory, "COM15")), answer As New Timer
+            IO.File.WriteAllLines(ini, New String() {"[Shutter]", "AutoConnectFlag=True", "COMPortName=" & first.Link})
+            ' Device Setting reaches the main window through My.Forms, as in the program.
+            Dim form As frmMain = SSH_C4B_Sample.My.MyProject.Forms.frmMain
+            Dim warnings As Integer = 0
+            ' The message boxes and the dialog are modal: they are answered from a timer.
+            AddHandler answer.Tick, Sub()
+                                        For Each open As Form In Application.OpenForms
+                                            If open.Text = "Warning" Then
+                                                warnings += 1
+                                                open.Close()
+                                                Return
+                                            ElseIf open.Name = "frmDeviceConfig" Then
+                                                Dim connect As Button = CType(open.Controls.Find("Button_Connect", True)(0), Button)
+                                                connect.PerformClick()
+                                                open.Controls.Find("CComboBox_ComPort", True)(0).Text = "COM15"
+                                                connect.PerformClick()
+                                                CType(open.Controls("Button_Cancel"), Button).PerformClick()
+                                                Return
+                                            End If
+                                        Next
+                                    End Sub
+            answer.Interval = 50
+            answer.Start()
+            form.Show()
+            first.Dispose()
+            WaitFor(Function() warnings = 1)
+            MenuItem(form, "MenuStrip_Tool", "Config_Device").PerformClick()
+            Assert.Equal(second.Link, IO.Path.GetFullPath(form.ShutterControlClass.PortName))
+            For Each shown As String In New String() {"CLOSE", "OPEN"}
+                Click(form, "Button_OperateCH1")
+                WaitFor(Function() form.Controls("Button_OperateCH1").Text = shown)
+            Next
+            Assert.Equal(1, warnings)
+            form.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub InterlockInputTurnsTheIndicatorRed()
         Using line As New StandInLine(interlock:=True), form As frmMain = StartConnected(line)
             WaitFor(Function() form.Controls("Label_Ilock").BackColor = Color.OrangeRed)
