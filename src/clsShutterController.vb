@@ -264,12 +264,8 @@ Public Class clsShutterController
                 Dim send_arg As String = "GS"
 
                 comports.WriteLine(send_arg)
-                If Command() = "debug" Then
-                End If
 
                 return_args = comports.ReadLine()
-                If Command() = "debug" Then
-                End If
                 If return_args(0) = "B"c Then
                     last_errormessage = "Parameters error"
                     Return False
@@ -339,12 +335,8 @@ Public Class clsShutterController
                 End If
 
                 comports.WriteLine(send_arg)
-                If Command() = "debug" Then
-                End If
 
                 return_args = comports.ReadLine()
-                If Command() = "debug" Then
-                End If
                 ' Both "B" and "F" replies mean the command was refused.
                 If return_args(0) = "B"c OrElse return_args(0) = "F"c Then
                     last_errormessage = "Parameters error"
@@ -361,8 +353,6 @@ Public Class clsShutterController
                     While comports.BytesToRead >= 0
                         If comports.BytesToRead > 0 Then
                             recieve_command_second = comports.ReadLine()
-                            If Command() = "debug" Then
-                            End If
                             Exit While
                         ElseIf Date.Now > wait_limit Then
                             Throw New TimeoutException()
@@ -400,12 +390,8 @@ Public Class clsShutterController
                 Dim send_arg As String = "GH " + channelnum.ToString()
 
                 comports.WriteLine(send_arg)
-                If Command() = "debug" Then
-                End If
 
                 return_args = comports.ReadLine()
-                If Command() = "debug" Then
-                End If
                 If return_args(0) = "B"c Then
                     last_errormessage = "Parameters error"
                     Return False
@@ -450,14 +436,9 @@ Public Class clsShutterController
                     send_command = send_arg
                 End If
 
-                If Command() = "debug" Then
-                End If
-
                 return_args = comports.ReadLine()
                 If constmonitorstatus_flag = False Then
                     recieve_command = return_args
-                End If
-                If Command() = "debug" Then
                 End If
                 If return_args(0) = "B"c OrElse return_args(0) = "F"c Then
                     last_errormessage = "Parameters error"
@@ -490,12 +471,8 @@ Public Class clsShutterController
                 Dim send_arg As String = "GM " + channelnum.ToString()
 
                 comports.WriteLine(send_arg)
-                If Command() = "debug" Then
-                End If
 
                 return_args = comports.ReadLine()
-                If Command() = "debug" Then
-                End If
                 If return_args(0) = "B"c Then
                     last_errormessage = "Parameters error"
                     Return False
@@ -539,12 +516,8 @@ Public Class clsShutterController
                 End If
 
                 comports.WriteLine(send_arg)
-                If Command() = "debug" Then
-                End If
 
                 return_args = comports.ReadLine()
-                If Command() = "debug" Then
-                End If
                 ' "B" and "F" are rejected. Any other reply is taken as success, and the cached
                 ' model is updated.
                 Select Case return_args(0)
@@ -583,12 +556,8 @@ Public Class clsShutterController
                 Dim send_arg As String = "IC " + channelnum.ToString()
 
                 comports.WriteLine(send_arg)
-                If Command() = "debug" Then
-                End If
 
                 return_args = comports.ReadLine()
-                If Command() = "debug" Then
-                End If
                 If return_args(0) = "B"c Then
                     last_errormessage = "Parameters error"
                     Return False
@@ -628,12 +597,8 @@ Public Class clsShutterController
                 Dim send_arg As String = "SP " + CInt(condition).ToString()
 
                 comports.WriteLine(send_arg)
-                If Command() = "debug" Then
-                End If
 
                 return_args = comports.ReadLine()
-                If Command() = "debug" Then
-                End If
                 If return_args(0) = "B"c Then
                     last_errormessage = "Parameters error"
                     Return False
@@ -662,12 +627,8 @@ Public Class clsShutterController
                 Dim send_arg As String = "RP"
 
                 comports.WriteLine(send_arg)
-                If Command() = "debug" Then
-                End If
 
                 return_args = comports.ReadLine()
-                If Command() = "debug" Then
-                End If
                 If return_args(0) = "B" Then
                     last_errormessage = "Parameters error"
                     Return False
@@ -719,12 +680,8 @@ Public Class clsShutterController
                 Dim send_arg As String = "ST " + channelnum.ToString() + "," + str
 
                 comports.WriteLine(send_arg)
-                If Command() = "debug" Then
-                End If
 
                 return_args = comports.ReadLine()
-                If Command() = "debug" Then
-                End If
                 If return_args(0) = "B"c Then
                     last_errormessage = "Parameters error"
                     Return False
@@ -758,12 +715,8 @@ Public Class clsShutterController
                 Dim send_arg As String = "GT " + channelnum.ToString()
 
                 comports.WriteLine(send_arg)
-                If Command() = "debug" Then
-                End If
 
                 return_args = comports.ReadLine()
-                If Command() = "debug" Then
-                End If
                 If return_args(0) = "B"c Then
                     last_errormessage = "Parameters error"
                     Return False
@@ -807,15 +760,9 @@ Public Class clsShutterController
 
                 comports.WriteLine(sendcom)
 
-                If Command() = "debug" Then
-                End If
-
                 ' The raw command and its reply are always recorded, whatever the monitoring flag.
                 send_command = sendcom
                 return_args = comports.ReadLine()
-
-                If Command() = "debug" Then
-                End If
 
                 recieve_command = return_args
 
@@ -835,8 +782,6 @@ Public Class clsShutterController
                         While comports.BytesToRead >= 0
                             If comports.BytesToRead > 0 Then
                                 recieve_command_second = comports.ReadLine()
-                                If Command() = "debug" Then
-                                End If
                                 Exit While
                             ElseIf Date.Now > wait_limit Then
                                 Throw New TimeoutException()
