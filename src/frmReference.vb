@@ -60,7 +60,7 @@ Public Class frmReference
 
     End Sub
 
-    Private Sub DataGridView1_SelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataGridView.SelectionChanged
+    Private Sub DataGridView_SelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataGridView.SelectionChanged
         Dim dgv As DataGridView = CType(sender, DataGridView)
         ' Clearing the current cell on every selection change keeps any row from staying
         ' highlighted, so the grid reads as a plain list.
@@ -73,31 +73,31 @@ Public Class frmReference
     Private Sub DispDataCommand(ByVal num As Integer)
         Select Case num
             Case 0
-                DataGridView.Item(1, num).Value = "Controller state readout"
+                DataGridView.Item(DataParamKind.Data_Command, num).Value = "Controller state readout"
             Case 1
-                DataGridView.Item(1, num).Value = "Open/Close control"
+                DataGridView.Item(DataParamKind.Data_Command, num).Value = "Open/Close control"
             Case 2
-                DataGridView.Item(1, num).Value = "Open/Close state readout"
+                DataGridView.Item(DataParamKind.Data_Command, num).Value = "Open/Close state readout"
             Case 3
-                DataGridView.Item(1, num).Value = "Operation mode setting"
+                DataGridView.Item(DataParamKind.Data_Command, num).Value = "Operation mode setting"
             Case 4
-                DataGridView.Item(1, num).Value = "Operation mode readout"
+                DataGridView.Item(DataParamKind.Data_Command, num).Value = "Operation mode readout"
             Case 5
-                DataGridView.Item(1, num).Value = "Timer setting"
+                DataGridView.Item(DataParamKind.Data_Command, num).Value = "Timer setting"
             Case 6
-                DataGridView.Item(1, num).Value = "Timer readout"
+                DataGridView.Item(DataParamKind.Data_Command, num).Value = "Timer readout"
             Case 7
-                DataGridView.Item(1, num).Value = "Model setting"
+                DataGridView.Item(DataParamKind.Data_Command, num).Value = "Model setting"
             Case 8
-                DataGridView.Item(1, num).Value = "Model readout"
+                DataGridView.Item(DataParamKind.Data_Command, num).Value = "Model readout"
             Case 9
-                DataGridView.Item(1, num).Value = "Front LED setting"
+                DataGridView.Item(DataParamKind.Data_Command, num).Value = "Front LED setting"
             Case 10
-                DataGridView.Item(1, num).Value = "Front LED state readout"
+                DataGridView.Item(DataParamKind.Data_Command, num).Value = "Front LED state readout"
             Case 11
-                DataGridView.Item(1, num).Value = "Com-condition setting"
+                DataGridView.Item(DataParamKind.Data_Command, num).Value = "Com-condition setting"
             Case 12
-                DataGridView.Item(1, num).Value = "Com-condition readout"
+                DataGridView.Item(DataParamKind.Data_Command, num).Value = "Com-condition readout"
         End Select
 
     End Sub
@@ -108,31 +108,31 @@ Public Class frmReference
     Private Sub DispDataCode(ByVal num As Integer)
         Select Case num
             Case 0
-                DataGridView.Item(2, num).Value = "GS"
+                DataGridView.Item(DataParamKind.Data_Code, num).Value = "GS"
             Case 1
-                DataGridView.Item(2, num).Value = "SH□[X],[Y]"
+                DataGridView.Item(DataParamKind.Data_Code, num).Value = "SH□[X],[Y]"
             Case 2
-                DataGridView.Item(2, num).Value = "GH□[X]"
+                DataGridView.Item(DataParamKind.Data_Code, num).Value = "GH□[X]"
             Case 3
-                DataGridView.Item(2, num).Value = "SM□[X],[Y]"
+                DataGridView.Item(DataParamKind.Data_Code, num).Value = "SM□[X],[Y]"
             Case 4
-                DataGridView.Item(2, num).Value = "GM□[X]"
+                DataGridView.Item(DataParamKind.Data_Code, num).Value = "GM□[X]"
             Case 5
-                DataGridView.Item(2, num).Value = "ST□[X],[YYYY]"
+                DataGridView.Item(DataParamKind.Data_Code, num).Value = "ST□[X],[YYYY]"
             Case 6
-                DataGridView.Item(2, num).Value = "GT□[X]"
+                DataGridView.Item(DataParamKind.Data_Code, num).Value = "GT□[X]"
             Case 7
-                DataGridView.Item(2, num).Value = "PC□[X],[YYY]"
+                DataGridView.Item(DataParamKind.Data_Code, num).Value = "PC□[X],[YYY]"
             Case 8
-                DataGridView.Item(2, num).Value = "IC□[X]"
+                DataGridView.Item(DataParamKind.Data_Code, num).Value = "IC□[X]"
             Case 9
-                DataGridView.Item(2, num).Value = "SF□[Y]"
+                DataGridView.Item(DataParamKind.Data_Code, num).Value = "SF□[Y]"
             Case 10
-                DataGridView.Item(2, num).Value = "RF"
+                DataGridView.Item(DataParamKind.Data_Code, num).Value = "RF"
             Case 11
-                DataGridView.Item(2, num).Value = "SP□[Y]"
+                DataGridView.Item(DataParamKind.Data_Code, num).Value = "SP□[Y]"
             Case 12
-                DataGridView.Item(2, num).Value = "RP"
+                DataGridView.Item(DataParamKind.Data_Code, num).Value = "RP"
         End Select
     End Sub
 
@@ -143,32 +143,32 @@ Public Class frmReference
     Private Sub DispDataNote(ByVal num As Integer)
         Select Case num
             Case 0
-                DataGridView.Item(3, num).Value = "Nothing"
+                DataGridView.Item(DataParamKind.Data_Note, num).Value = "Nothing"
             Case 1
-                DataGridView.Item(3, num).Value = "[X]-CH:1-4, [Y]-0:Close/1:Open"
+                DataGridView.Item(DataParamKind.Data_Note, num).Value = "[X]-CH:1-4, [Y]-0:Close/1:Open"
             Case 2
-                DataGridView.Item(3, num).Value = "[X]-CH:1-4"
+                DataGridView.Item(DataParamKind.Data_Note, num).Value = "[X]-CH:1-4"
             Case 3
-                DataGridView.Item(3, num).Value = "[X]-CH:1-4, [Y]-0:Bulk/1:Timer"
+                DataGridView.Item(DataParamKind.Data_Note, num).Value = "[X]-CH:1-4, [Y]-0:Bulk/1:Timer"
             Case 4
-                DataGridView.Item(3, num).Value = "[X]-CH:1-4"
+                DataGridView.Item(DataParamKind.Data_Note, num).Value = "[X]-CH:1-4"
             Case 5
                 ' The timer value is in units of 0.1 s, so 0150 sets 15.0 s and 9999 sets 999.9 s.
-                DataGridView.Item(3, num).Value = "[X]-CH:1-4, [YYYY]-0000～9999：Unit 0.1s"
+                DataGridView.Item(DataParamKind.Data_Note, num).Value = "[X]-CH:1-4, [YYYY]-0000～9999：Unit 0.1s"
             Case 6
-                DataGridView.Item(3, num).Value = "[X]-CH:1-4"
+                DataGridView.Item(DataParamKind.Data_Note, num).Value = "[X]-CH:1-4"
             Case 7
-                DataGridView.Item(3, num).Value = "[X]-CH:1-4, [YYY]-002:Solenoid/100:Release"
+                DataGridView.Item(DataParamKind.Data_Note, num).Value = "[X]-CH:1-4, [YYY]-002:Solenoid/100:Release"
             Case 8
-                DataGridView.Item(3, num).Value = "[X]-CH:1-4"
+                DataGridView.Item(DataParamKind.Data_Note, num).Value = "[X]-CH:1-4"
             Case 9
-                DataGridView.Item(3, num).Value = "[Y]-0:LED OFF/1:LED ON"
+                DataGridView.Item(DataParamKind.Data_Note, num).Value = "[Y]-0:LED OFF/1:LED ON"
             Case 10
-                DataGridView.Item(3, num).Value = "Nothing"
+                DataGridView.Item(DataParamKind.Data_Note, num).Value = "Nothing"
             Case 11
-                DataGridView.Item(3, num).Value = "[Y]-0:Interupt packet unused/1:use"
+                DataGridView.Item(DataParamKind.Data_Note, num).Value = "[Y]-0:Interupt packet unused/1:use"
             Case 12
-                DataGridView.Item(3, num).Value = "Nothing"
+                DataGridView.Item(DataParamKind.Data_Note, num).Value = "Nothing"
         End Select
 
     End Sub
