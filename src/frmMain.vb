@@ -189,7 +189,7 @@ Public Class frmMain
             f.mShutterParameters = Me.mShutter                                  ' 今回のシャッター設定値
             Dim result As DialogResult = f.ShowDialog
 
-            If (result.OK = result) Then
+            If result = DialogResult.OK Then
                 Me.mShutter = f.mShutterParameters                              ' 変更されたシャッター設定値をセット
                 Call DispParameter()                                            ' パラメーター表示
             End If
@@ -220,7 +220,6 @@ Public Class frmMain
     Private Sub Help_UsersGuide_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Help_UsersManual.Click
         Dim info As New ProcessStartInfo
         Dim p As New System.Diagnostics.Process
-        Dim writer As New ArrayList
         ' The manual must sit next to the executable, named after the assembly with " User's
         ' Manual_E.pdf" appended. It is opened through the viewer registered for the file type.
         Dim pdfPath As String = My.Application.Info.DirectoryPath & "\" & My.Application.Info.AssemblyName & " User's Manual_E.pdf"
@@ -583,9 +582,9 @@ Public Class frmMain
         'シャッター関連設定値---------------------------------------------------------------------------------------------------------------------------------------------------
         file.FileName = My.Application.Info.AssemblyName & "_Setting.ini"
         '起動時自動接続シャッター
-        mShutter.auto_connect_flag = CBool(file.GetBool("Shutter", "AutoConnectFlag", SHUTTER_AUTO_CONNECT_FLAG_DEFAULT))
+        mShutter.auto_connect_flag = file.GetBool("Shutter", "AutoConnectFlag", SHUTTER_AUTO_CONNECT_FLAG_DEFAULT)
         '使用COMポート
-        mShutter.com_port_name = CStr(file.GetStr("Shutter", "COMPortName", SHUTTER_COMPORT_NAME_DEFAULT))
+        mShutter.com_port_name = file.GetStr("Shutter", "COMPortName", SHUTTER_COMPORT_NAME_DEFAULT)
     End Sub
 
     ''' <summary>
@@ -695,7 +694,7 @@ Public Class frmMain
         For ch = 1 To shutter.ChannelNum
             ' Every connect overwrites each channel's timer with 1 unit, shown as 0.1 s, before
             ' reading it back. Timer lengths held earlier by the controller are not kept.
-            result = shutter.SetTimerValue(ch, 1)                               ' タイマー値設定
+            result = shutter.SetTimerValue(ch, TIMERVALUE_DEFAULT)                  ' タイマー値設定
             If result = FALSE Then                                              ' 失敗したら
                 Return FALSE                                                    ' 終了
             End If

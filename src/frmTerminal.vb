@@ -149,10 +149,7 @@ Public Class frmTerminal
 
 #Region "エラーメッセージ生成"
     Private Sub CreateErrorMessage(ByVal errmsg As String)
-        Dim ret As Integer
-        '
-        ret = MsgBox(errmsg, MsgBoxStyle.Critical, "Warning")
-        '
+        MsgBox(errmsg, MsgBoxStyle.Critical, "Warning")
     End Sub
 #End Region
 
